@@ -5,6 +5,11 @@ Imports System.Math
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
+    Friend numeros, pom1 As Integer
+    Friend M(2), F(2), Mplus(2), OK(16), MS(3), i(10), u(11) As Double
+    Friend Jred, Mm, Mmm, nm, n, r, ep, P As Double
+    Friend hodnota_zacatek(6), radek_zacatek(7) As String
+    Friend msg1 As String = "Některá pole byla prázdná a byla doplněna výchozími hodnotami."
 
     '''''' zápis do pole
 
@@ -13,6 +18,13 @@ Partial Friend Class Form1
         ' are read; it comes from the same control that picks the formula below, so both agree.
         numeros = NumericUpDown1.Value
         kontrola_OK()
+        ' kontrola
+        If TextBox7.Text = "" Then
+            ' When the field is empty, "1" is written back and the notice below is shown once.
+            ' pom1 is then reset so the message does not repeat.
+            TextBox7.Text = "1"
+            pom1 = 1
+        End If
         prirad_hodnoty()
 
         ' Zatížení
@@ -36,13 +48,6 @@ Partial Friend Class Form1
             TextBox9.Text = F(1)
         End If
 
-        ' kontrola
-        If TextBox7.Text = "" Then
-            ' When the field is empty, "1" is written back and the notice below is shown once.
-            ' pom1 is then reset so the message does not repeat.
-            TextBox7.Text = "1"
-            pom1 = 1
-        End If
 
 
 
@@ -215,7 +220,7 @@ Partial Friend Class Form1
         radek_zacatek(1) = "Základní jednotky: " & hodnota_zacatek(1) & vbCr & vbCr
         radek_zacatek(2) = GroupBox2.Text & vbCr
         ' Each line is the field label, a tab, the entered value and the unit label, ended by
-        ' vbCr.
+        ' vbCr, which becomes vbLf below: Mono's RichTextBox breaks lines only at vbLf.
         radek_zacatek(3) = Label3.Text & vbTab & hodnota_zacatek(2) & " " & Label4.Text & vbCr
         radek_zacatek(4) = Label7.Text & vbTab & hodnota_zacatek(3) & " " & Label8.Text & vbCr
         radek_zacatek(5) = Label9.Text & vbTab & hodnota_zacatek(4) & " " & Label10.Text & vbCr
@@ -224,7 +229,7 @@ Partial Friend Class Form1
 
         ' Assigning Text replaces the whole report, so this section must be written before any
         ' other section is appended.
-        RichTextBox1.Text = radek_zacatek(1) & radek_zacatek(2) & radek_zacatek(3) & radek_zacatek(4) & radek_zacatek(5) & radek_zacatek(6) & radek_zacatek(7)
+        RichTextBox1.Text = Replace(radek_zacatek(1) & radek_zacatek(2) & radek_zacatek(3) & radek_zacatek(4) & radek_zacatek(5) & radek_zacatek(6) & radek_zacatek(7), vbCr, vbLf)
     End Function
 
     ''' <summary>
@@ -330,5 +335,111 @@ Partial Friend Class Form1
         MS(2) = TextBox54.Text
         MS(3) = TextBox50.Text
     End Function
+
+    ''' <summary>
+    ''' Writes a neutral value into each empty field that prirad_hodnoty reads (0 for an inertia,
+    ''' 1 for a ratio or an efficiency) and sets pom1, so that Button3 shows msg1 once. TextBox7
+    ''' is left to Button3.
+    ''' </summary>
+    Public Sub kontrola_OK()
+        Dim k As Integer = 0
+        For Each pole_stupne As TextBox In GroupBox5.Controls.OfType(Of TextBox)()
+            If k \ 4 < numeros Then dopln(pole_stupne, IIf(k Mod 4 < 2, "0", "1"))
+            k = k + 1
+        Next
+        dopln(TextBox54, "0")
+        dopln(TextBox50, "0")
+        dopln(TextBox51, "1")
+        dopln(TextBox52, "1")
+        dopln(TextBox15, "1")
+    End Sub
+
+    Private Sub dopln(ByVal pole As TextBox, ByVal hodnota As String)
+        If pole.Text = "" Then
+            pole.Text = hodnota
+            pom1 = 1
+        End If
+    End Sub
+
+    ''''''''''''''''''''' Nastavení a pohyb výstupu
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If RadioButton1.Checked Then zakl_jednotky()
+        Dim k As Integer = 0
+        For Each pole_stupne As TextBox In GroupBox5.Controls.OfType(Of TextBox)()
+            pole_stupne.Enabled = k \ 4 < NumericUpDown1.Value
+            k = k + 1
+        Next
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        r = TextBox5.Text
+        TextBox4.Text = TextBox2.Text / r
+        n = 30 * TextBox4.Text / pi
+        TextBox1.Text = n
+        ep = TextBox3.Text / r
+        TextBox6.Text = ep
+    End Sub
+
+    ''''''''''''''''''''' Zpráva
+
+    ''' <summary>
+    ''' The whole report: ukaz_zacatek sets the text, then the load, each stage that numeros counts,
+    ''' the motor side and the results are appended, one entry a line.
+    ''' </summary>
+    Private Sub ukaz_celou_zpravu()
+        ukaz_zacatek()
+        Dim pole_stupnu() As TextBox = GroupBox5.Controls.OfType(Of TextBox)().ToArray()
+        Dim zprava As String = GroupBox3.Text & vbLf
+        zprava &= radek(Label15, TextBox7, Label16.Text) & radek(Label17, TextBox8, Label18.Text) & radek(Label19, TextBox9, Label20.Text)
+        zprava &= radek(Label21, TextBox10, Label22.Text) & radek(Label23, TextBox11, Label24.Text) & vbLf
+        zprava &= GroupBox5.Text & vbLf
+        For k As Integer = 1 To numeros
+            zprava &= k & ". stupeň" & vbLf
+            zprava &= radek(Label45, pole_stupnu(4 * k - 4), Label60.Text) & radek(Label46, pole_stupnu(4 * k - 3), Label61.Text)
+            zprava &= radek(Label47, pole_stupnu(4 * k - 2)) & radek(Label48, pole_stupnu(4 * k - 1))
+        Next
+        zprava &= vbLf & GroupBox6.Text & vbLf
+        zprava &= radek(Label67, TextBox54, Label66.Text) & radek(Label49, TextBox50, Label53.Text) & radek(Label50, TextBox51) & radek(Label51, TextBox52)
+        zprava &= radek(Label31, TextBox15, Label32.Text) & vbLf & "Výsledky" & vbLf
+        zprava &= radek(Label27, TextBox13, Label28.Text) & radek(Label29, TextBox14, Label30.Text) & radek(Label25, TextBox12, Label26.Text)
+        zprava &= radek(Label33, TextBox16, Label34.Text) & radek(Label52, TextBox55, Label59.Text) & radek(Label35, TextBox17, Label36.Text) & radek(Label64, TextBox53, Label65.Text)
+        RichTextBox1.AppendText(zprava)
+    End Sub
+
+    Private Function radek(ByVal popis As Label, ByVal pole As TextBox, Optional ByVal jednotka As String = "") As String
+        Return popis.Text & vbTab & pole.Text & " " & jednotka & vbLf
+    End Function
+
+    ''''''''''''''''''''' Menu
+
+    Private Sub UložitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UložitToolStripMenuItem.Click
+        Save_nahled()
+    End Sub
+
+    Private Sub NáhledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NáhledToolStripMenuItem.Click
+        ukaz_celou_zpravu()
+    End Sub
+
+    Private Sub NovýToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NovýToolStripMenuItem.Click
+        For Each skupina As Control In Controls
+            For Each pole As TextBox In skupina.Controls.OfType(Of TextBox)()
+                pole.Text = ""
+            Next
+        Next
+        RichTextBox1.Clear()
+    End Sub
+
+    Private Sub MetodikaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MetodikaToolStripMenuItem.Click
+        MsgBox("Celkový převod i je součin převodů stupňů a redukce u motoru, celková účinnost η součin jejich účinností." & vbLf & vbLf &
+               "Jred = J motoru + (J na výstupu redukce + J hnacího kola 1. stupně) / i9² + (J hnaného kola k-tého stupně + J hnacího kola dalšího stupně) / (i9 · i1 · … · ik)² + …; J zátěže se dělí druhou mocninou celkového převodu." & vbLf & vbLf &
+               "Mm = (Jred · ε · i + M / i + F · r / i) / η" & vbLf &
+               "nm = n · i / η" & vbLf &
+               "P = Mm / η motoru · 2 · π · nm / 60", MsgBoxStyle.Information, MetodikaToolStripMenuItem.Text)
+    End Sub
+
+    Private Sub OProgramuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OProgramuToolStripMenuItem.Click
+        MsgBox(Text & vbLf & "verze " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information, OProgramuToolStripMenuItem.Text)
+    End Sub
 
 End Class
