@@ -342,10 +342,9 @@ Partial Friend Class Form1
     ''' is left to Button3.
     ''' </summary>
     Public Sub kontrola_OK()
-        Dim k As Integer = 0
-        For Each pole_stupne As TextBox In GroupBox5.Controls.OfType(Of TextBox)()
-            If k \ 4 < numeros Then dopln(pole_stupne, IIf(k Mod 4 < 2, "0", "1"))
-            k = k + 1
+        Dim pole() As TextBox = pole_stupnu()
+        For k As Integer = 0 To 4 * numeros - 1
+            dopln(pole(k), IIf(k Mod 4 < 2, "0", "1"))
         Next
         dopln(TextBox54, "0")
         dopln(TextBox50, "0")
@@ -353,6 +352,14 @@ Partial Friend Class Form1
         dopln(TextBox52, "1")
         dopln(TextBox15, "1")
     End Sub
+
+    ''' <summary>
+    ''' The stage boxes TextBox18 to TextBox49, row by row: stage k holds items 4k-4 to 4k-1 (its two
+    ''' inertias, its ratio and its efficiency), in the order InitializeComponent adds them.
+    ''' </summary>
+    Private Function pole_stupnu() As TextBox()
+        Return GroupBox5.Controls.OfType(Of TextBox)().ToArray()
+    End Function
 
     Private Sub dopln(ByVal pole As TextBox, ByVal hodnota As String)
         If pole.Text = "" Then
@@ -365,10 +372,9 @@ Partial Friend Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If RadioButton1.Checked Then zakl_jednotky()
-        Dim k As Integer = 0
-        For Each pole_stupne As TextBox In GroupBox5.Controls.OfType(Of TextBox)()
-            pole_stupne.Enabled = k \ 4 < NumericUpDown1.Value
-            k = k + 1
+        Dim pole() As TextBox = pole_stupnu()
+        For k As Integer = 0 To pole.Length - 1
+            pole(k).Enabled = k \ 4 < NumericUpDown1.Value
         Next
     End Sub
 
@@ -389,15 +395,15 @@ Partial Friend Class Form1
     ''' </summary>
     Private Sub ukaz_celou_zpravu()
         ukaz_zacatek()
-        Dim pole_stupnu() As TextBox = GroupBox5.Controls.OfType(Of TextBox)().ToArray()
+        Dim pole() As TextBox = pole_stupnu()
         Dim zprava As String = GroupBox3.Text & vbLf
         zprava &= radek(Label15, TextBox7, Label16.Text) & radek(Label17, TextBox8, Label18.Text) & radek(Label19, TextBox9, Label20.Text)
         zprava &= radek(Label21, TextBox10, Label22.Text) & radek(Label23, TextBox11, Label24.Text) & vbLf
         zprava &= GroupBox5.Text & vbLf
         For k As Integer = 1 To numeros
             zprava &= k & ". stupeň" & vbLf
-            zprava &= radek(Label45, pole_stupnu(4 * k - 4), Label60.Text) & radek(Label46, pole_stupnu(4 * k - 3), Label61.Text)
-            zprava &= radek(Label47, pole_stupnu(4 * k - 2)) & radek(Label48, pole_stupnu(4 * k - 1))
+            zprava &= radek(Label45, pole(4 * k - 4), Label60.Text) & radek(Label46, pole(4 * k - 3), Label61.Text)
+            zprava &= radek(Label47, pole(4 * k - 2)) & radek(Label48, pole(4 * k - 1))
         Next
         zprava &= vbLf & GroupBox6.Text & vbLf
         zprava &= radek(Label67, TextBox54, Label66.Text) & radek(Label49, TextBox50, Label53.Text) & radek(Label50, TextBox51) & radek(Label51, TextBox52)

@@ -14,8 +14,7 @@ Partial Friend Class Form1
 
     ''' <summary>
     ''' Creates and places the controls. Each row is a caption, its box and its unit label. The
-    ''' stage boxes are added to GroupBox5 row by row, TextBox18 to TextBox49, and Button1 and
-    ''' kontrola_OK rely on that order.
+    ''' stage boxes are added to GroupBox5 row by row, TextBox18 to TextBox49 (see pole_stupnu).
     ''' </summary>
     Private Sub InitializeComponent()
         NovýToolStripMenuItem = New ToolStripMenuItem("Nový")
