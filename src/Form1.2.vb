@@ -150,9 +150,9 @@ Partial Friend Class Form1
         ' Shown against the mNm unit label, so 0.25 Nm appears as 250.
         Mmm = Mm * 1000
 
-        ' Motor speed is the output speed times the total ratio, divided by u(11). With n=100,
-        ' i(10)=15 and u(11)=1, nm is 1500.
-        nm = n * i(10) / u(11)
+        ' Motor speed is the output speed times the total ratio; efficiency does not change it.
+        ' With n=100 and i(10)=15, nm is 1500.
+        nm = n * i(10)
 
         ' 2·π·nm/60 turns nm in revolutions per minute into rad/s. With Mm=2, u(10)=1 and nm=1500,
         ' P is about 314.16 W.
@@ -440,7 +440,7 @@ Partial Friend Class Form1
         MsgBox("Celkový převod i je součin převodů stupňů a redukce u motoru, celková účinnost η součin jejich účinností." & vbLf & vbLf &
                "Jred = J motoru + (J na výstupu redukce + J hnacího kola 1. stupně) / i9² + (J hnaného kola k-tého stupně + J hnacího kola dalšího stupně) / (i9 · i1 · … · ik)² + …; J zátěže se dělí druhou mocninou celkového převodu." & vbLf & vbLf &
                "Mm = (Jred · ε · i + M / i + F · r / i) / η" & vbLf &
-               "nm = n · i / η" & vbLf &
+               "nm = n · i" & vbLf &
                "P = Mm / η motoru · 2 · π · nm / 60", MsgBoxStyle.Information, MetodikaToolStripMenuItem.Text)
     End Sub
 

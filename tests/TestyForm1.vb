@@ -63,7 +63,7 @@ Public Class TestyForm1
             Dim mm = (jred * 20 * 5 + 2 / 5 + 1 / 5) / 0.98
             Assert.Equal(mm, CDbl(f.TextBox16.Text), 9)
             Assert.Equal(mm * 1000, CDbl(f.TextBox55.Text), 6)
-            Dim nm = 300 / Math.PI * 5 / 0.98
+            Dim nm = 300 / Math.PI * 5
             Assert.Equal(nm, CDbl(f.TextBox53.Text), 6)
             Assert.Equal(mm / 0.9 * 2 * nm * Math.PI / 60, CDbl(f.TextBox17.Text), 6)
         End Using
