@@ -163,7 +163,7 @@ Partial Friend Class Form1
         TextBox14.Text = i(10)
         TextBox12.Text = Jred
         TextBox16.Text = Mm
-        TextBox55.text = Mmm
+        TextBox55.Text = Mmm
         TextBox17.Text = P
         TextBox53.Text = nm
 
