@@ -5,7 +5,7 @@ Imports System.Math
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
-    Friend numeros, pom1 As Integer
+    Friend pocet_stupnu, pom1 As Integer
     Friend M(2), F(2), Mplus(2), OK(16), MS(3), i(10), u(11) As Double
     Friend Jred, Mm, Mmm, nm, n, r, ep, P As Double
     Friend hodnota_zacatek(6), radek_zacatek(7) As String
@@ -14,9 +14,9 @@ Partial Friend Class Form1
     '''''' zápis do pole
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ' numeros must be set before prirad_hodnoty runs, because it decides how many stage rows
-        ' are read; it comes from the same control that picks the formula below, so both agree.
-        numeros = NumericUpDown1.Value
+        ' pocet_stupnu must be set before prirad_hodnoty runs, because it decides how many stage
+        ' rows are read; it comes from the same control that picks the formula below, so both agree.
+        pocet_stupnu = NumericUpDown1.Value
         kontrola_OK()
         ' kontrola
         If TextBox7.Text = "" Then
@@ -266,56 +266,56 @@ Partial Friend Class Form1
 
         ' OK
 
-        If numeros > 0 Then
+        If pocet_stupnu > 0 Then
             OK(1) = TextBox18.Text
             OK(2) = TextBox19.Text
             i(1) = TextBox20.Text
             u(1) = TextBox21.Text
         End If
 
-        If numeros > 1 Then
+        If pocet_stupnu > 1 Then
             OK(3) = TextBox22.Text
             OK(4) = TextBox23.Text
             i(2) = TextBox24.Text
             u(2) = TextBox25.Text
         End If
 
-        If numeros > 2 Then
+        If pocet_stupnu > 2 Then
             OK(5) = TextBox26.Text
             OK(6) = TextBox27.Text
             i(3) = TextBox28.Text
             u(3) = TextBox29.Text
         End If
 
-        If numeros > 3 Then
+        If pocet_stupnu > 3 Then
             OK(7) = TextBox30.Text
             OK(8) = TextBox31.Text
             i(4) = TextBox32.Text
             u(4) = TextBox33.Text
         End If
 
-        If numeros > 4 Then
+        If pocet_stupnu > 4 Then
             OK(9) = TextBox34.Text
             OK(10) = TextBox35.Text
             i(5) = TextBox36.Text
             u(5) = TextBox37.Text
         End If
 
-        If numeros > 5 Then
+        If pocet_stupnu > 5 Then
             OK(11) = TextBox38.Text
             OK(12) = TextBox39.Text
             i(6) = TextBox40.Text
             u(6) = TextBox41.Text
         End If
 
-        If numeros > 6 Then
+        If pocet_stupnu > 6 Then
             OK(13) = TextBox42.Text
             OK(14) = TextBox43.Text
             i(7) = TextBox44.Text
             u(7) = TextBox45.Text
         End If
 
-        If numeros > 7 Then
+        If pocet_stupnu > 7 Then
             OK(15) = TextBox46.Text
             OK(16) = TextBox47.Text
             i(8) = TextBox48.Text
@@ -343,7 +343,7 @@ Partial Friend Class Form1
     ''' </summary>
     Public Sub kontrola_OK()
         Dim pole() As TextBox = pole_stupnu()
-        For k As Integer = 0 To 4 * numeros - 1
+        For k As Integer = 0 To 4 * pocet_stupnu - 1
             dopln(pole(k), IIf(k Mod 4 < 2, "0", "1"))
         Next
         dopln(TextBox54, "0")
@@ -390,8 +390,8 @@ Partial Friend Class Form1
     ''''''''''''''''''''' Zpráva
 
     ''' <summary>
-    ''' The whole report: ukaz_zacatek sets the text, then the load, each stage that numeros counts,
-    ''' the motor side and the results are appended, one entry a line.
+    ''' The whole report: ukaz_zacatek sets the text, then the load, each stage that pocet_stupnu
+    ''' counts, the motor side and the results are appended, one entry a line.
     ''' </summary>
     Private Sub ukaz_celou_zpravu()
         ukaz_zacatek()
@@ -400,7 +400,7 @@ Partial Friend Class Form1
         zprava &= radek(Label15, TextBox7, Label16.Text) & radek(Label17, TextBox8, Label18.Text) & radek(Label19, TextBox9, Label20.Text)
         zprava &= radek(Label21, TextBox10, Label22.Text) & radek(Label23, TextBox11, Label24.Text) & vbLf
         zprava &= GroupBox5.Text & vbLf
-        For k As Integer = 1 To numeros
+        For k As Integer = 1 To pocet_stupnu
             zprava &= k & ". stupeň" & vbLf
             zprava &= radek(Label45, pole(4 * k - 4), Label60.Text) & radek(Label46, pole(4 * k - 3), Label61.Text)
             zprava &= radek(Label47, pole(4 * k - 2)) & radek(Label48, pole(4 * k - 1))

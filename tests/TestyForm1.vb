@@ -84,7 +84,7 @@ Public Class TestyForm1
     <Fact>
     Public Sub kontrola_OK_doplni_prazdna_pole_pocitanych_stupnu_a_motoru()
         Using f As New Form1
-            f.numeros = 1
+            f.pocet_stupnu = 1
             f.TextBox20.Text = "4"
             f.TextBox51.Text = "5"
             f.kontrola_OK()
